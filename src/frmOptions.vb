@@ -31,8 +31,7 @@ Public Class frmOptions
         ShowMicrosoftRuntime = sbShowRuntime.Value
         HideMicrosoftApps = sbHideMicrosoft.Value
 
-        ' objfrmMain is Shared and never set in this class; if it is still Nothing when Save is
-        ' clicked, this call throws.
+        ' frmMain sets objfrmMain before it shows this dialog.
         objfrmMain.btiRefresh_Click(Nothing, Nothing)
         Me.Close()
     End Sub
