@@ -2,21 +2,6 @@
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
 
-    'Form overrides dispose to clean up the component list.
-    <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        Try
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
-            End If
-        Finally
-            MyBase.Dispose(disposing)
-        End Try
-    End Sub
-
-    'Required by the Windows Form Designer
-    Private components As System.ComponentModel.IContainer
-
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.barMain = New DevComponents.DotNetBar.Bar()
@@ -31,36 +16,21 @@ Partial Class frmMain
         Me.chPackage = New System.Windows.Forms.ColumnHeader()
         Me.cdBackground = New System.Windows.Forms.ColorDialog()
         Me.SuspendLayout()
-        '
-        'barMain
-        '
         Me.barMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btiRefresh, Me.btiUninstall, Me.btiView, Me.btiBackgroundColor, Me.btiOptions})
-        Me.barMain.Name = "barMain"
         Me.btiRefresh.Text = "Refresh"
         Me.btiUninstall.Text = "Uninstall"
         Me.btiView.Text = "View"
         Me.btiBackgroundColor.Text = "Background Color"
         Me.btiOptions.Text = "Options"
-        '
-        'lvApps
-        '
         Me.lvApps.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.chName, Me.chPublisher, Me.chPackage})
         Me.lvApps.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lvApps.FullRowSelect = True
-        Me.lvApps.Name = "lvApps"
         Me.chName.Text = "Name"
-        Me.chName.Width = 200
         Me.chPublisher.Text = "Publisher"
-        Me.chPublisher.Width = 160
         Me.chPackage.Text = "Package"
-        Me.chPackage.Width = 360
-        '
-        'frmMain
-        '
         Me.ClientSize = New System.Drawing.Size(760, 480)
         Me.Controls.Add(Me.lvApps)
         Me.Controls.Add(Me.barMain)
-        Me.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Name = "frmMain"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.ResumeLayout(False)

@@ -21,7 +21,7 @@ Namespace W10MPCL
     Public Module SoftwareInfo
         Public ReadOnly Property SubProgramRegistryConfigKey As String
             Get
-                Return "Software\W10MPCL\" & Application.ProductName
+                Return "Software\W10MPCL\" & If(Reflection.Assembly.GetEntryAssembly(), Reflection.Assembly.GetCallingAssembly()).GetName().Name
             End Get
         End Property
     End Module
