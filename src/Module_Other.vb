@@ -39,7 +39,7 @@ Module Module_Other
             Return CType(W10MPCL.OperateRegistry.REG_DWORD_GetValue(Registry.CurrentUser, configKeyName, "LastSortOrder", 0), System.Windows.Forms.SortOrder)
         End Get
         Set(value As System.Windows.Forms.SortOrder)
-            W10MPCL.OperateRegistry.REG_DWORD_SetValue(Registry.CurrentUser, configKeyName, "LastSortOrder", CInt(value), -2)
+            W10MPCL.OperateRegistry.REG_DWORD_SetValue(Registry.CurrentUser, configKeyName, "LastSortOrder", value, -2)
         End Set
     End Property
     Public Property ShowMicrosoftRuntime As Boolean
@@ -61,13 +61,13 @@ Module Module_Other
     Public Property BackgroundColor As System.Drawing.Color
         Get
             ' A value of -2 marks "no colour saved".
-            Dim Color As Integer = W10MPCL.OperateRegistry.REG_DWORD_GetValue(Registry.CurrentUser, configKeyName, "BackgroundColor", -2)
-            If Color = -2 Then
+            Dim Argb As Integer = W10MPCL.OperateRegistry.REG_DWORD_GetValue(Registry.CurrentUser, configKeyName, "BackgroundColor", -2)
+            If Argb = -2 Then
                 ' Nothing for a Color structure is Color.Empty, so callers can test IsEmpty to
                 ' keep the default background.
                 Return Nothing
             Else
-                Return System.Drawing.Color.FromArgb(Color)
+                Return System.Drawing.Color.FromArgb(Argb)
             End If
         End Get
         Set(value As System.Drawing.Color)
